@@ -126,7 +126,7 @@ Partial Public Class Form1
         ' Proceeds if either box holds something other than its prompt text. ComboBox1 is read
         ' first, then replaced by ComboBox6 when that was the last one clicked. If both show their
         ' prompts, Chosen_Event keeps its previous value.
-        If ComboBox1.Text <> "Choose/Type a 'Final Fantasy Tactics' Ordered Event or Custom Event" Or ComboBox6.Text <> "Choose/Type a 'Vanilla Plus' Ordered Event or Custom Event" Then
+        If ComboBox1.Text <> "Choose/Type a Final Fantasy Tactics Ordered Event or Custom Event" Or ComboBox6.Text <> "Choose/Type a Vanilla Plus Ordered Event or Custom Event" Then
             'Converts the ComboBox Text into a String.  
             Chosen_Event = ComboBox1.Text
             Chosen_Event_Untouched = ComboBox1.Text

@@ -7,7 +7,7 @@ Partial Public Class Form1
 
         Map_Toggle = 0
         If ComboBox4.Text = "Choose/Type an Event-Containing Folder to Open From or Save To" = False Then Directory = ComboBox4.Text
-        If ComboBox1.Text = "Choose/Type a 'Final Fantasy Tactics' Ordered Event or Custom Event" = False Or ComboBox6.Text = "Choose/Type a 'Vanilla Plus' Ordered Event or Custom Event" = False Then
+        If ComboBox1.Text = "Choose/Type a Final Fantasy Tactics Ordered Event or Custom Event" = False Or ComboBox6.Text = "Choose/Type a Vanilla Plus Ordered Event or Custom Event" = False Then
             Chosen_Event = ComboBox1.Text
             If Last_Clicked_Event_Scroller = 1 Then Chosen_Event = ComboBox6.Text
         End If
@@ -89,10 +89,10 @@ Partial Public Class Form1
         ' event.txt is overwritten on every save. Every file written here puts the same marker
         ' comment before and after the script.
         Dim Event_Writer As New StreamWriter(AppDomain.CurrentDomain.BaseDirectory() & "event.txt")
+        Custom_Name = ComboBox1.Text
+        If Last_Clicked_Event_Scroller = 1 Then Custom_Name = ComboBox6.Text
+        Name_Finder = Split(Custom_Name, ": ")
         If Fine_Back_Up_My_Damn_Event_Already = 6 Then
-            Custom_Name = ComboBox1.Text
-            If Last_Clicked_Event_Scroller = 1 Then Custom_Name = ComboBox6.Text
-            Name_Finder = Split(Custom_Name, ": ")
             Dim Event_Writer_3 As New StreamWriter(AppDomain.CurrentDomain.BaseDirectory() & "Custom Event Directory\" & Name_Finder(0) & ".txt")
             Event_Writer_3.Write("//____Don't Remove This Comment" & vbCrLf & TextBox1.Text & vbCrLf & "//____Don't Remove This Comment")
             Event_Writer_3.Close()
@@ -102,7 +102,7 @@ Partial Public Class Form1
         Event_Writer.Close()
 
         Dim Dir_Check As Integer = 0
-        If Directory <> "Final Fantasy Tactics Event Directory" And Directory <> "Vanilla Plus Event Directory" And Directory <> "Final Fantasy Tactics [Complete] Event Directory" And Directory <> "Vanilla Plus [Complete] Event Directory" And Directory <> "PSX Events" And Directory = "Decompiled TEST.EVT (PSX Events.txt Notepad File)" = True Then
+        If Directory <> "Final Fantasy Tactics Event Directory" And Directory <> "Vanilla Plus Event Directory" And Directory <> "Final Fantasy Tactics [Complete] Event Directory" And Directory <> "Vanilla Plus [Complete] Event Directory" And Directory <> "PSX Events" And Directory = "Decompiled TEST.EVT (PSX Events.txt Notepad File)" = False Then
             If System.IO.Directory.Exists(AppDomain.CurrentDomain.BaseDirectory() & Directory) = True Then
                 Dim Event_Writer_2 As StreamWriter
                 Event_Writer_2 = New StreamWriter(AppDomain.CurrentDomain.BaseDirectory() & Directory & "\" & Name_Finder(0) & ".txt")

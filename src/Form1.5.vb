@@ -71,9 +71,9 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        ' Shell does not wait, so the compiler is still starting while the loop
-                        ' moves on and the next match rewrites event.txt.
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        ' Shell waits for the compiler to end before the loop moves on and the next
+                        ' match rewrites event.txt.
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & "\event.txt")
                         NewLine = Sr.ReadToEnd
@@ -82,7 +82,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf (Directory = "Decompiled TEST.EVT (PSX Events.txt Notepad File)") And IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "\PSX Events.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & "\PSX Events.txt")
                         Dim Psx_Text As String = Sr.ReadToEnd
@@ -104,7 +104,7 @@ Partial Public Class Form1
                             Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                             Write.Write("//____Don't Remove This Comment" & vbNewLine & Cut2(0) & vbNewLine & "//____Don't Remove This Comment")
                             Write.Close()
-                            Shell("Event_Compiler_2.01b.exe", vbHide)
+                            Shell("Event_Compiler_2.01b.exe", vbHide, True)
                         End If
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\EVT_" & Decimal_Script & "_" & High & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\EVT_" & Decimal_Script & "_" & High & ".txt")
@@ -114,7 +114,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\EVT_" & Decimal_Script & "_" & High & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\EVT_" & Decimal_Script & "_" & High & "\event.txt")
                         NewLine = Sr.ReadToEnd
@@ -123,7 +123,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & " 0x" & High & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & " 0x" & High & ".txt")
                         NewLine = Sr.ReadToEnd
@@ -132,7 +132,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Offset & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Offset & ".txt")
                         NewLine = Sr.ReadToEnd
@@ -141,7 +141,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & High & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & High & ".txt")
                         NewLine = Sr.ReadToEnd
@@ -150,7 +150,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\x" & High & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\x" & High & ".txt")
                         NewLine = Sr.ReadToEnd
@@ -159,7 +159,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\0x" & High & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\0x" & High & ".txt")
                         NewLine = Sr.ReadToEnd
@@ -168,7 +168,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & " 0x" & High & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & " 0x" & High & "\event.txt")
                         NewLine = Sr.ReadToEnd
@@ -177,7 +177,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Low & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Low & "\event.txt")
                         NewLine = Sr.ReadToEnd
@@ -186,7 +186,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & High & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & High & "\event.txt")
                         NewLine = Sr.ReadToEnd
@@ -195,7 +195,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\x" & High & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\x" & High & "\event.txt")
                         NewLine = Sr.ReadToEnd
@@ -204,7 +204,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\0x" & High & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\0x" & High & "\event.txt")
                         NewLine = Sr.ReadToEnd
@@ -213,7 +213,7 @@ Partial Public Class Form1
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
                         Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
-                        Shell("Event_Compiler_2.01b.exe", vbHide)
+                        Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     End If
                     Compile_Loop = Compile_Loop + 1
                 Loop

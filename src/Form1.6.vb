@@ -408,7 +408,7 @@ Partial Public Class Form1
         Map_Toggle = 0
     End Sub
 
-    Private Sub TextBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.Click
         Map_Toggle = 0
     End Sub
 

@@ -58,7 +58,7 @@ Partial Public Class Form1
     Dim Map_Toggle As Integer = 0
 
 
-    Dim Error_Check As Integer = 1
+    Dim Error_Check As Integer = 0
 
     Dim Error_Message As String = ""
 
