@@ -10,6 +10,8 @@ cp $out/libuser32.so $out/libkernel32.so
 # MONO_IOMAP reaches managed file calls only: native image loads and process starts take the program's
 # backslash paths literally, so each such file gets a link whose name holds the backslash.
 cd $out
+# Mono starts the stand-ins that Shell names once they may be executed.
+chmod +x Event_*.exe "Event Decompiler 2"/*.exe
 for file in "Map List"/* "Event Decompiler 2"/*; do ln -sfn "$file" "${file/\//\\}"; done
 export MONO_IOMAP=all
 if [ "$1" = test ]; then
