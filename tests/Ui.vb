@@ -70,6 +70,13 @@ Module Ui
     End Function
 
     ''' <summary>
+    ''' Raises a control's event as Windows Forms does for the user's click or key, e.g. OnKeyUp.
+    ''' </summary>
+    Sub Raise(ByVal Target As Control, ByVal Handler As String, ByVal Args As EventArgs)
+        GetType(Control).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {Args})
+    End Sub
+
+    ''' <summary>
     ''' Waits up to ten seconds for an outside program to bring a condition about.
     ''' </summary>
     Function Eventually(ByVal Condition As Func(Of Boolean)) As Boolean

@@ -1,0 +1,93 @@
+Imports System.IO
+Imports WindowsApplication1.My
+
+''' <summary>
+''' Open Indexed Event and Save As Event.txt, with Form6's backup question.
+''' </summary>
+Public Class EventFileTests
+
+    Const Event_Text As String = "Offset(x00004000)" & vbCrLf & vbCrLf & "EventEnd()"
+    Const Marker As String = "//____Don't Remove This Comment"
+
+    Shared Function Saved(ByVal Name As String) As String
+        Return File.ReadAllText(Path.Combine(Folder, Name))
+    End Function
+
+    ''' <summary>
+    ''' Types an event name and a folder, then saves with Form6's answer and returns the messages.
+    ''' </summary>
+    Shared Function Save(ByVal Main_Window As WindowsApplication1.Form1, ByVal Answer As String, Optional ByVal Typed_Folder As String = "Typed Folder") As List(Of String)
+        Directory.CreateDirectory(Path.Combine(Folder, "Typed Folder"))
+        Main_Window.ComboBox1.Text = "Event 00004000 0x002 Test"
+        Main_Window.ComboBox4.Text = Typed_Folder
+        Main_Window.TextBox1.Text = Event_Text
+        Main_Window.Button2.PerformClick()
+        Dim Button = If(Answer = "Yes", MyProject.Forms.Form6.Button1, MyProject.Forms.Form6.Button2)
+        Return Answered(Sub() Button.PerformClick())
+    End Function
+
+    <Fact>
+    Public Sub Save_with_a_backup_writes_event_txt_the_backup_and_the_typed_folder()
+        Run(Sub(Main_Window)
+                Dim Messages = Save(Main_Window, "Yes")
+                Dim Written = Marker & vbCrLf & Event_Text & vbCrLf & Marker
+                Assert.Equal(Written, Saved("event.txt"))
+                Assert.Equal(Written, Saved("Custom Event Directory/Event 00004000 0x002 Test.txt"))
+                Assert.Equal(Written, Saved("Typed Folder/Event 00004000 0x002 Test.txt"))
+                Assert.Equal({"Event written to event.txt, waiting to compile!" & vbCrLf &
+                              "Event written to Custom Event Directory, waiting to compile!" & vbCrLf &
+                              "Event written to chosen Directory, waiting to compile!"}, Messages)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Save_without_a_backup_skips_the_backup_and_stops_asking_once_told()
+        Run(Sub(Main_Window)
+                MyProject.Forms.Form6.CheckBox1.Checked = True
+                Save(Main_Window, "No")
+                Assert.True(File.Exists(Path.Combine(Folder, "event.txt")))
+                Assert.True(File.Exists(Path.Combine(Folder, "Typed Folder/Event 00004000 0x002 Test.txt")))
+                Assert.Empty(Directory.GetFiles(Path.Combine(Folder, "Custom Event Directory")))
+
+                File.Delete(Path.Combine(Folder, "event.txt"))
+                Dim Messages = Answered(Sub()
+                                            Main_Window.Button2.PerformClick()
+                                            Application.DoEvents()
+                                        End Sub)
+                Assert.Single(Messages)
+                Assert.True(File.Exists(Path.Combine(Folder, "event.txt")))
+                Assert.Empty(Directory.GetFiles(Path.Combine(Folder, "Custom Event Directory")))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Save_to_the_decompiled_entry_rewrites_that_event_in_PSX_Events_txt()
+        Run(Sub(Main_Window)
+                File.WriteAllText(Path.Combine(Folder, "PSX Events.txt"), "Offset(x00002000) first" & vbCrLf & Marker & vbCrLf & "Offset(x00004000) old" & vbCrLf & Marker)
+                Dim Messages = Save(Main_Window, "No", "Decompiled TEST.EVT (PSX Events.txt Notepad File)")
+                Assert.Equal({"Event written to event.txt, waiting to compile!" & vbCrLf & "Event written to PSX Events.txt, waiting to compile!"}, Messages)
+                Dim Psx = Saved("PSX Events.txt")
+                Assert.StartsWith("Offset(x00002000) first", Psx)
+                Assert.Contains(Event_Text, Psx)
+                Assert.DoesNotContain("old", Psx)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Open_loads_the_typed_event_and_with_both_boxes_on_their_prompts_the_last_one()
+        Run(Sub(Main_Window)
+                Directory.CreateDirectory(Path.Combine(Folder, "Typed Folder"))
+                File.WriteAllText(Path.Combine(Folder, "Typed Folder/Event 00004000.txt"), Event_Text)
+                Main_Window.ComboBox4.Text = "Typed Folder"
+                Main_Window.ComboBox1.Text = "Event 00004000 0x002 Test"
+                Main_Window.Button1.PerformClick()
+                Assert.Equal(Event_Text, Main_Window.TextBox1.Text)
+
+                File.WriteAllText(Path.Combine(Folder, "Typed Folder/Event 00004000.txt"), "changed")
+                Main_Window.ComboBox1.Text = "Choose/Type a Final Fantasy Tactics Ordered Event or Custom Event"
+                Main_Window.Button1.PerformClick()
+                Assert.Equal("changed", Main_Window.TextBox1.Text)
+            End Sub)
+    End Sub
+
+End Class
