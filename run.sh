@@ -15,8 +15,10 @@ chmod +x Event_*.exe "Event Decompiler 2"/*.exe
 for file in "Map List"/* "Event Decompiler 2"/*; do ln -sfn "$file" "${file/\//\\}"; done
 export MONO_IOMAP=all
 if [ "$1" = test ]; then
-  # Run beside the program, in its own application domain, so the base folder is the program's.
-  cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/* .
+  # The runner runs beside the program and keeps the tests in its own domain (-noappdomain), so the
+  # base folder that the program reads its files from is the program's.
+  packages=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')
+  cp "$packages"/xunit.runner.console/2.9.3/tools/net48/* .
   exec xvfb-run -a mono xunit.console.exe Tests.dll -noappdomain -parallel none
 fi
 exec mono WindowsApplication1.exe
