@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Text
-Imports System.Threading
 Imports WindowsApplication1.My
 
 ''' <summary>
@@ -13,6 +12,10 @@ Public Class CompilerTests
     Shared Function Slot(ByVal Offset As Integer, ByVal Length As Integer) As String
         Dim Evt = File.ReadAllBytes(Test_Evt)
         Return Encoding.UTF8.GetString(Evt, Offset, Length)
+    End Function
+
+    Shared Function Written(ByVal Name As String) As String
+        Return If(File.Exists(Path.Combine(Folder, Name)), File.ReadAllText(Path.Combine(Folder, Name)), "")
     End Function
 
     <Fact>
@@ -64,10 +67,9 @@ Public Class CompilerTests
                 File.WriteAllBytes(Test_Evt, Evt)
                 Dim Messages = Answered(Sub() Main_Window.Button4.PerformClick(), "Yes")
                 Assert.Equal("Your Events were successfully Decompiled from the provided TEST.EVT!", Messages.Last())
-                Assert.True(Eventually(Function() File.Exists(Path.Combine(Folder, "PSX Events/Event 00008000.txt")) And File.Exists(Path.Combine(Folder, "PSX Events.txt"))))
-                Thread.Sleep(500)
-                Assert.Equal("Offset(x00004000) A" & vbCrLf & "Offset(x00008000) B" & vbCrLf, File.ReadAllText(Path.Combine(Folder, "PSX Events.txt")))
-                Assert.Equal("Offset(x00004000) A", File.ReadAllText(Path.Combine(Folder, "PSX Events/Event 00004000.txt")))
+                Assert.True(Eventually(Function() Written("PSX Events.txt") = "Offset(x00004000) A" & vbCrLf & "Offset(x00008000) B" & vbCrLf))
+                Assert.True(Eventually(Function() Written("PSX Events/Event 00004000.txt") = "Offset(x00004000) A"))
+                Assert.True(Eventually(Function() Written("PSX Events/Event 00008000.txt") = "Offset(x00008000) B"))
             End Sub)
     End Sub
 
