@@ -14,10 +14,6 @@ Public Class CompilerTests
         Return Encoding.UTF8.GetString(Evt, Offset, Length)
     End Function
 
-    Shared Function Written(ByVal Name As String) As String
-        Return If(File.Exists(Path.Combine(Folder, Name)), File.ReadAllText(Path.Combine(Folder, Name)), "")
-    End Function
-
     <Fact>
     Public Sub Compile_asks_once_then_compiles_event_txt_into_its_slot()
         Run(Sub(Main_Window)

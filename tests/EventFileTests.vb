@@ -9,10 +9,6 @@ Public Class EventFileTests
     Const Event_Text As String = "Offset(x00004000)" & vbCrLf & vbCrLf & "EventEnd()"
     Const Marker As String = "//____Don't Remove This Comment"
 
-    Shared Function Saved(ByVal Name As String) As String
-        Return File.ReadAllText(Path.Combine(Folder, Name))
-    End Function
-
     ''' <summary>
     ''' Types an event name and a folder, then saves with Form6's answer and returns the messages.
     ''' </summary>
@@ -30,10 +26,10 @@ Public Class EventFileTests
     Public Sub Save_with_a_backup_writes_event_txt_the_backup_and_the_typed_folder()
         Run(Sub(Main_Window)
                 Dim Messages = Save(Main_Window, "Yes")
-                Dim Written = Marker & vbCrLf & Event_Text & vbCrLf & Marker
-                Assert.Equal(Written, Saved("event.txt"))
-                Assert.Equal(Written, Saved("Custom Event Directory/Event 00004000 0x002 Test.txt"))
-                Assert.Equal(Written, Saved("Typed Folder/Event 00004000 0x002 Test.txt"))
+                Dim Expected = Marker & vbCrLf & Event_Text & vbCrLf & Marker
+                Assert.Equal(Expected, Written("event.txt"))
+                Assert.Equal(Expected, Written("Custom Event Directory/Event 00004000 0x002 Test.txt"))
+                Assert.Equal(Expected, Written("Typed Folder/Event 00004000 0x002 Test.txt"))
                 Assert.Equal({"Event written to event.txt, waiting to compile!" & vbCrLf &
                               "Event written to Custom Event Directory, waiting to compile!" & vbCrLf &
                               "Event written to chosen Directory, waiting to compile!"}, Messages)
@@ -66,7 +62,7 @@ Public Class EventFileTests
                 File.WriteAllText(Path.Combine(Folder, "PSX Events.txt"), "Offset(x00002000) first" & vbCrLf & Marker & vbCrLf & "Offset(x00004000) old" & vbCrLf & Marker)
                 Dim Messages = Save(Main_Window, "No", "Decompiled TEST.EVT (PSX Events.txt Notepad File)")
                 Assert.Equal({"Event written to event.txt, waiting to compile!" & vbCrLf & "Event written to PSX Events.txt, waiting to compile!"}, Messages)
-                Dim Psx = Saved("PSX Events.txt")
+                Dim Psx = Written("PSX Events.txt")
                 Assert.StartsWith("Offset(x00002000) first", Psx)
                 Assert.Contains(Event_Text, Psx)
                 Assert.DoesNotContain("old", Psx)

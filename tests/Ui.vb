@@ -70,6 +70,13 @@ Module Ui
     End Function
 
     ''' <summary>
+    ''' The text of a file in the program's folder, or "" while there is none.
+    ''' </summary>
+    Function Written(ByVal Name As String) As String
+        Return If(File.Exists(Path.Combine(Folder, Name)), File.ReadAllText(Path.Combine(Folder, Name)), "")
+    End Function
+
+    ''' <summary>
     ''' Raises a control's event as Windows Forms does for the user's click or key, e.g. OnKeyUp.
     ''' </summary>
     Sub Raise(ByVal Target As Control, ByVal Handler As String, ByVal Args As EventArgs)
