@@ -112,6 +112,7 @@ Cleanup:
                 ' chosen folder.
                 Dim Seek_Textbox As New System.IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & "PSX Events.txt")
                 Dim Replace_Molester As String = Seek_Textbox.ReadToEnd
+                Seek_Textbox.Close()
                 ' Offset keeps this wrapped form afterwards, so Previous_Offset receives
                 ' "Offset(x...)" when this branch runs.
                 Offset = "Offset(x" + Offset + ")"

@@ -127,12 +127,10 @@ Partial Public Class Form1
             Dim Offset_Finder() As String
             Dim Offset_Finder_2() As String
 
-            Offset = "Offset(x" & Offset & ")"
-
-            If InStr(Psx_Text, Offset) <> -1 Then
+            If InStr(Psx_Text, "Offset(x" & Offset & ")") > 0 Then
                 ' Replacing the marker with "~~" makes Split leave an empty middle part, so index
                 ' 2 holds the text after the marker.
-                Psx_Text = Replace(Psx_Text, Offset, "~~")
+                Psx_Text = Replace(Psx_Text, "Offset(x" & Offset & ")", "~~")
                 Offset_Finder = Psx_Text.Split("~")
                 ' Both names refer to the same array, so a write through either one changes both.
                 Offset_Finder_2 = Offset_Finder
@@ -158,7 +156,7 @@ Partial Public Class Form1
                 Offset_Finder_2(0) = Offset_Finder_2(0).Replace("~", "")
                 Offset_Finder = Split(Offset_Finder(2), "_", 2)
                 Offset_Finder_2(1) = Offset_Finder(0)
-                Offset_Finder_2(2) = Offset_Finder(2)
+                Offset_Finder_2(2) = Offset_Finder(1)
                 Offset_Finder(0) = Offset_Finder_2(0) & Offset_Finder_2(1) & vbCrLf & "//____Don't Remove This Comment" & vbCrLf & TextBox1.Text & vbCrLf & "//____Don't Remove This Comment" & Offset_Finder_2(2)
                 Dim Psx_Overwrite As New StreamWriter(AppDomain.CurrentDomain.BaseDirectory() & "\PSX Events.txt")
                 Psx_Overwrite.Write(Offset_Finder(0))

@@ -57,15 +57,28 @@ Public Class EventFileTests
     End Sub
 
     <Fact>
-    Public Sub Save_to_the_decompiled_entry_rewrites_that_event_in_PSX_Events_txt()
+    Public Sub Save_to_the_decompiled_entry_rewrites_an_opened_event_and_adds_a_missing_one_after_the_slot_before()
         Run(Sub(Main_Window)
+                Const Decompiled As String = "Decompiled TEST.EVT (PSX Events.txt Notepad File)"
                 File.WriteAllText(Path.Combine(Folder, "PSX Events.txt"), "Offset(x00002000) first" & vbCrLf & Marker & vbCrLf & "Offset(x00004000) old" & vbCrLf & Marker)
-                Dim Messages = Save(Main_Window, "No", "Decompiled TEST.EVT (PSX Events.txt Notepad File)")
+                Main_Window.ComboBox4.Text = Decompiled
+                Main_Window.ComboBox1.Text = "Event 00004000 0x002 Test"
+                Main_Window.Button1.PerformClick()
+                Assert.StartsWith("Offset(x00004000) old", Main_Window.TextBox1.Text)
+                Dim Messages = Save(Main_Window, "No", Decompiled)
                 Assert.Equal({"Event written to event.txt, waiting to compile!" & vbCrLf & "Event written to PSX Events.txt, waiting to compile!"}, Messages)
                 Dim Psx = Written("PSX Events.txt")
                 Assert.StartsWith("Offset(x00002000) first", Psx)
                 Assert.Contains(Event_Text, Psx)
                 Assert.DoesNotContain("old", Psx)
+
+                Main_Window.ComboBox1.Text = "Event 00006000 0x003 Test"
+                Main_Window.TextBox1.Text = "Offset(x00006000) added"
+                Main_Window.Button2.PerformClick()
+                Messages = Answered(Sub() MyProject.Forms.Form6.Button2.PerformClick())
+                Assert.EndsWith("Event written to PSX Events.txt, waiting to compile!", Messages.Single())
+                Psx = Written("PSX Events.txt")
+                Assert.InRange(Psx.IndexOf("Offset(x00006000) added"), Psx.IndexOf(Event_Text) + 1, Integer.MaxValue)
             End Sub)
     End Sub
 
