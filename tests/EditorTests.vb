@@ -70,6 +70,19 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub Find_Next_of_a_missing_word_offers_to_wrap_once_then_says_there_is_none()
+        Run(Sub(Main_Window)
+                Main_Window.TextBox1.Text = "due"
+                Ctrl(Main_Window, Keys.F)
+                MyProject.Forms.Form7.TextBox1.Text = "fee"
+                Dim Messages = Answered(Sub() MyProject.Forms.Form7.Button1.PerformClick(), "Yes")
+                Assert.Equal(2, Messages.Count)
+                Assert.StartsWith("You reached the end of your Event!", Messages(0))
+                Assert.Equal("No more entries for your Search target in your editing window!", Messages(1))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Match_case_finds_only_the_same_case()
         Run(Sub(Main_Window)
                 Main_Window.TextBox1.Text = "Due due"
