@@ -105,7 +105,7 @@ Public Class Form4
             ' Time passes this check only as a whole number from -327 to 327, so the scaled value
             ' stays within five digits.
             If Time > 327.69 Or Time < -327.69 Then
-                Error_Message = Error_Message + "Zoom Percent out of bounds. Valid values are 327.67 to -327.67"
+                Error_Message = Error_Message + "Time out of bounds. Valid values are 327.67 to -327.67"
                 Fatal_Error = 1
             End If
 
