@@ -304,29 +304,25 @@ Partial Public Class Form1
                 PictureBox1.Load()
             ElseIf View = "South Corner View" Then
                 ' Same hex-to-decimal naming as the South view in the map handler, with suffix _1.
-                Map = Map.Insert(3, "~")
-                Dim Find_Actual_Map As String() = Map.Split("~")
+                Dim Find_Actual_Map As String() = Map.Insert(3, "~").Split("~")
                 Find_Actual_Map(0) = "&H" + Find_Actual_Map(0)
                 Dim HexToLong As Long = Val(Find_Actual_Map(0))
                 PictureBox1.ImageLocation = System.AppDomain.CurrentDomain.BaseDirectory & "Map List\" & HexToLong & "_1.gif"
                 PictureBox1.Load()
             ElseIf View = "East Corner View" Then
-                Map = Map.Insert(3, "~")
-                Dim Find_Actual_Map As String() = Map.Split("~")
+                Dim Find_Actual_Map As String() = Map.Insert(3, "~").Split("~")
                 Find_Actual_Map(0) = "&H" + Find_Actual_Map(0)
                 Dim HexToLong As Long = Val(Find_Actual_Map(0))
                 PictureBox1.ImageLocation = System.AppDomain.CurrentDomain.BaseDirectory & "Map List\" & HexToLong & "_2.gif"
                 PictureBox1.Load()
             ElseIf View = "North Corner View" Then
-                Map = Map.Insert(3, "~")
-                Dim Find_Actual_Map As String() = Map.Split("~")
+                Dim Find_Actual_Map As String() = Map.Insert(3, "~").Split("~")
                 Find_Actual_Map(0) = "&H" + Find_Actual_Map(0)
                 Dim HexToLong As Long = Val(Find_Actual_Map(0))
                 PictureBox1.ImageLocation = System.AppDomain.CurrentDomain.BaseDirectory & "Map List\" & HexToLong & "_3.gif"
                 PictureBox1.Load()
             ElseIf View = "West Corner View" Then
-                Map = Map.Insert(3, "~")
-                Dim Find_Actual_Map As String() = Map.Split("~")
+                Dim Find_Actual_Map As String() = Map.Insert(3, "~").Split("~")
                 Find_Actual_Map(0) = "&H" + Find_Actual_Map(0)
                 Dim HexToLong As Long = Val(Find_Actual_Map(0))
                 PictureBox1.ImageLocation = System.AppDomain.CurrentDomain.BaseDirectory & "Map List\" & HexToLong & "_4.gif"

@@ -28,6 +28,16 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub A_view_chosen_before_any_map_shows_the_start_map_in_that_view_and_then_in_the_next()
+        Run(Sub(Main_Window)
+                Main_Window.ComboBox5.SelectedItem = "South Corner View"
+                Assert.EndsWith("Map List\125_1.gif", Main_Window.PictureBox1.ImageLocation)
+                Main_Window.ComboBox5.SelectedItem = "Bird's Eye View"
+                Assert.EndsWith("Map List\07D - Unknown.png", Main_Window.PictureBox1.ImageLocation)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub A_command_shows_its_help_first_and_then_goes_in_before_EventEnd()
         Run(Sub(Main_Window)
                 Directory.CreateDirectory(Path.Combine(Folder, "Command List"))
