@@ -21,9 +21,10 @@ Partial Public Class Form1
 
             End If
 
-            ' This takes the three characters at index 17 to 19 of the entry text. The text needs
-            ' at least 20 characters or Insert throws. A "~" already in the text would shift the
-            ' split pieces.
+            ' This takes the three characters at index 17 to 19 of the entry text, which is first
+            ' padded with spaces to 20 characters. A "~" already in the text would shift the split
+            ' pieces.
+            Chosen_Event_With_Script = Chosen_Event_With_Script.PadRight(20)
             Chosen_Event_With_Script = Chosen_Event_With_Script.Insert(17, "~")
             Script_Finder = Chosen_Event_With_Script.Split("~")
             Script_Finder(1) = Script_Finder(1).Insert(3, "~")
@@ -38,11 +39,11 @@ Partial Public Class Form1
             ' This replaces the sliced entry text, so only Event_Script and Decimal_Script keep
             ' the result of that slicing.
             Chosen_Event_With_Script = Chosen_Event_Untouched
-            ' Splits at the first space only. The text needs a space, or Name_Holster(1) does not
-            ' exist on the next line.
+            ' Splits at the first space only. Without a space, Name_Holster(1) is Nothing.
             Name_Holster = Split(Chosen_Event_Untouched, " ", 2)
+            ReDim Preserve Name_Holster(1)
 
-            If IsNumeric(Val("&H" + Name_Holster(1).Remove(8))) Then
+            If Len(Name_Holster(1)) > 8 AndAlso IsNumeric("&H" + Name_Holster(1).Remove(8)) Then
 
                 ' Drops the first nine characters, an eight-character field plus its separating
                 ' space, so the name patterns below append only the trailing name.

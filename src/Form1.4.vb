@@ -23,7 +23,7 @@ Partial Public Class Form1
                 Event_Script = "&H" & Event_With_Script(2)
 
                 Dim Dec_script As Integer
-                Dec_script = Val(Decimal_Script) * 8192
+                Dec_script = Val(Event_Script) * 8192
                 Offset = Hex(Dec_script)
                 ' Cutting at 11 keeps the "ABC_DEF_012" form and drops any text after it.
                 Chosen_Event = Chosen_Event.Insert(11, "~")
@@ -57,7 +57,9 @@ Partial Public Class Form1
 
             Chosen_Event_With_Script = ComboBox1.Text
             If Last_Clicked_Event_Scroller = 1 Then Chosen_Event_With_Script = ComboBox6.Text
-            ' The three characters starting at index 17 are taken as the script number in hex.
+            ' The three characters starting at index 17 are taken as the script number in hex;
+            ' shorter names are padded with spaces to reach them.
+            Chosen_Event_With_Script = Chosen_Event_With_Script.PadRight(20)
             Chosen_Event_With_Script = Chosen_Event_With_Script.Insert(17, "~")
             Script_Finder = Chosen_Event_With_Script.Split("~")
             Custom_Name = Script_Finder(0)
@@ -88,7 +90,6 @@ Partial Public Class Form1
 
         ' event.txt is overwritten on every save. Every file written here puts the same marker
         ' comment before and after the script.
-        Dim Event_Writer As New StreamWriter(AppDomain.CurrentDomain.BaseDirectory() & "event.txt")
         Custom_Name = ComboBox1.Text
         If Last_Clicked_Event_Scroller = 1 Then Custom_Name = ComboBox6.Text
         Name_Finder = Split(Custom_Name, ": ")
@@ -98,6 +99,7 @@ Partial Public Class Form1
             Event_Writer_3.Close()
             Custom_Check = 1
         End If
+        Dim Event_Writer As New StreamWriter(AppDomain.CurrentDomain.BaseDirectory() & "event.txt")
         Event_Writer.Write("//____Don't Remove This Comment" & vbCrLf & TextBox1.Text & vbCrLf & "//____Don't Remove This Comment")
         Event_Writer.Close()
 

@@ -46,12 +46,14 @@ Public Class EventFileTests
                 Assert.Empty(Directory.GetFiles(Path.Combine(Folder, "Custom Event Directory")))
 
                 File.Delete(Path.Combine(Folder, "event.txt"))
+                Main_Window.ComboBox1.Text = "Intro Scene"
                 Dim Messages = Answered(Sub()
                                             Main_Window.Button2.PerformClick()
                                             Application.DoEvents()
                                         End Sub)
                 Assert.Single(Messages)
                 Assert.True(File.Exists(Path.Combine(Folder, "event.txt")))
+                Assert.True(File.Exists(Path.Combine(Folder, "Typed Folder/Intro Scene.txt")))
                 Assert.Empty(Directory.GetFiles(Path.Combine(Folder, "Custom Event Directory")))
             End Sub)
     End Sub
@@ -60,7 +62,7 @@ Public Class EventFileTests
     Public Sub Save_to_the_decompiled_entry_rewrites_an_opened_event_and_adds_a_missing_one_after_the_slot_before()
         Run(Sub(Main_Window)
                 Const Decompiled As String = "Decompiled TEST.EVT (PSX Events.txt Notepad File)"
-                File.WriteAllText(Path.Combine(Folder, "PSX Events.txt"), "Offset(x00002000) first" & vbCrLf & Marker & vbCrLf & "Offset(x00004000) old" & vbCrLf & Marker)
+                File.WriteAllText(Path.Combine(Folder, "PSX Events.txt"), "Offset(x00004000) old" & vbCrLf & Marker)
                 Main_Window.ComboBox4.Text = Decompiled
                 Main_Window.ComboBox1.Text = "Event 00004000 0x002 Test"
                 Main_Window.Button1.PerformClick()
@@ -68,7 +70,6 @@ Public Class EventFileTests
                 Dim Messages = Save(Main_Window, "No", Decompiled)
                 Assert.Equal({"Event written to event.txt, waiting to compile!" & vbCrLf & "Event written to PSX Events.txt, waiting to compile!"}, Messages)
                 Dim Psx = Written("PSX Events.txt")
-                Assert.StartsWith("Offset(x00002000) first", Psx)
                 Assert.Contains(Event_Text, Psx)
                 Assert.DoesNotContain("old", Psx)
 
@@ -79,6 +80,20 @@ Public Class EventFileTests
                 Assert.EndsWith("Event written to PSX Events.txt, waiting to compile!", Messages.Single())
                 Psx = Written("PSX Events.txt")
                 Assert.InRange(Psx.IndexOf("Offset(x00006000) added"), Psx.IndexOf(Event_Text) + 1, Integer.MaxValue)
+
+                ' The first slot goes to the start of the file, and an "EVT_<decimal>_<hex>" name
+                ' saves into the slot of its script number.
+                For Each Slot In {"Event 00002000 0x001 Test|Offset(x00002000) first", "EVT_002_002|Offset(x00004000) renamed"}
+                    Main_Window.ComboBox1.Text = Slot.Split("|")(0)
+                    Main_Window.TextBox1.Text = Slot.Split("|")(1)
+                    Main_Window.Button2.PerformClick()
+                    Answered(Sub() MyProject.Forms.Form6.Button2.PerformClick())
+                Next
+                Psx = Written("PSX Events.txt")
+                Assert.StartsWith(Marker & "Offset(x00002000) first", Psx)
+                Assert.Contains("Offset(x00004000) renamed", Psx)
+                Assert.DoesNotContain(Event_Text, Psx)
+                Assert.Contains("Offset(x00006000) added", Psx)
             End Sub)
     End Sub
 
@@ -96,6 +111,34 @@ Public Class EventFileTests
                 Main_Window.ComboBox1.Text = "Choose/Type a Final Fantasy Tactics Ordered Event or Custom Event"
                 Main_Window.Button1.PerformClick()
                 Assert.Equal("changed", Main_Window.TextBox1.Text)
+
+                ' Short typed names, with and without a space, open the file of that name.
+                For Each Typed In {"Intro Scene", "EVT_003_003"}
+                    File.WriteAllText(Path.Combine(Folder, "Typed Folder/" & Typed & ".txt"), Typed)
+                    Main_Window.ComboBox1.Text = Typed
+                    Main_Window.Button1.PerformClick()
+                    Assert.Equal(Typed, Main_Window.TextBox1.Text)
+                Next
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Open_after_an_edit_asks_first_and_its_keys_answer()
+        Run(Sub(Main_Window)
+                Directory.CreateDirectory(Path.Combine(Folder, "Typed Folder"))
+                File.WriteAllText(Path.Combine(Folder, "Typed Folder/Event 00004000.txt"), Event_Text)
+                Main_Window.ComboBox4.Text = "Typed Folder"
+                Main_Window.ComboBox1.Text = "Event 00004000 0x002 Test"
+                Main_Window.TextBox1.Text = "edited"
+                Main_Window.Button1.PerformClick()
+                Dim Question = MyProject.Forms.Form2
+                Assert.True(Question.Visible)
+                Assert.Equal("edited", Main_Window.TextBox1.Text)
+                ' Ctrl+Y, as the focused button receives it.
+                Dim Key_Up = Message.Create(Question.ActiveControl.Handle, &H101, New IntPtr(Keys.Control Or Keys.Y), IntPtr.Zero)
+                Dim Arguments As Object() = {Key_Up}
+                GetType(Control).GetMethod("ProcessKeyMessage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Question.ActiveControl, Arguments)
+                Assert.Equal(Event_Text, Main_Window.TextBox1.Text)
             End Sub)
     End Sub
 
