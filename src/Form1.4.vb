@@ -230,7 +230,7 @@ Partial Public Class Form1
                     Error_Message = "Error found in Event written to Offset " & MultiOffset & "."
                     Error_Check = 1
                 Else
-                    Error_Message = vbCrLf & "Error found in Event written to Offset " & MultiOffset & "."
+                    Error_Message = Error_Message & vbCrLf & "Error found in Event written to Offset " & MultiOffset & "."
                 End If
             End If
             test2 = GetWindowThreadProcessId(test3, test6)
@@ -268,14 +268,15 @@ Partial Public Class Form1
                 ' MultiCompile is 1 only around this call, so only windows from this run count as
                 ' errors.
                 MultiCompile = 1
-                Call CloseCompilerWindow(Offset & "0")
+                Call CloseCompilerWindow(Offset)
                 MultiCompile = 0
                 If Error_Check = 0 Then
                     MsgBox("Event Compiled successfully to Offset " & Offset & "!", , "EasyVent Editor Super Perfect v1.7 by SampleModder")
                 Else
                     MsgBox(Error_Message & vbCrLf & "Please proofread your Event and try again!", , "EasyVent Editor Super Perfect v1.7 by SampleModder")
-                    ' Clears the flag so the next compile reports only its own errors.
+                    ' Clears the flag and message so the next compile reports only its own errors.
                     Error_Check = 0
+                    Error_Message = ""
                 End If
             Else
                 MsgBox("You forgot to Save an event.txt file!  You can't compile what doesn't exist!  Save one and try again!", , "EasyVent Editor Super Perfect v1.7 by SampleModder")

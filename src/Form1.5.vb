@@ -9,11 +9,10 @@ Partial Public Class Form1
         Map_Toggle = 0
         Form5.Close()
         MultiCompile = 1
+        ' The combo box text names the folder, unless it still shows the prompt.
+        If ComboBox4.Text <> "Choose/Type an Event-Containing Folder to Open From or Save To" Then Directory = ComboBox4.Text
         If (IO.Directory.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory)) Or (Directory = "Decompiled TEST.EVT (PSX Events.txt Notepad File)") Then
             If IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "\TEST.EVT") Then
-                ' The checks above used the previous Directory value. From here on the combo box
-                ' text names the folder, unless it still shows the prompt.
-                If ComboBox4.Text <> "Choose/Type an Event-Containing Folder to Open From or Save To" Then Directory = ComboBox4.Text
                 Dim Low_Step As String = "2000"
                 Dim High_Step As String = "1"
                 Dim Low As String = "4000"
@@ -54,6 +53,7 @@ Partial Public Class Form1
                         Decimal_Script = "0" & Decimal_Script
                     Loop
                     Chosen_Event = "Event " & Low
+                    Offset = "Offset(x" & Low & ")"
                     CloseCompilerWindow(Dex_Catcher)
                     ' Only the first existing name is compiled for an index. The order is Event
                     ' <offset>.txt, Event <offset>\event.txt, the PSX Events.txt section,
@@ -87,7 +87,6 @@ Partial Public Class Form1
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & "\PSX Events.txt")
                         Dim Psx_Text As String = Sr.ReadToEnd
                         Sr.Close()
-                        Offset = "Offset(x" & Low & ")"
                         ' If this offset header is absent, nothing is compiled for this index. The
                         ' file names below are not tried either, because this ElseIf already
                         ' matched.
@@ -217,13 +216,14 @@ Partial Public Class Form1
                     End If
                     Compile_Loop = Compile_Loop + 1
                 Loop
-                ' Error_Check and Error_Message are not set in this method, so the report depends
-                ' on what they hold on entry. The flag is cleared after a failure report.
+                ' CloseCompilerWindow sets Error_Check and Error_Message for each event that
+                ' stopped on an error. Both are cleared after a failure report.
                 If Error_Check = 0 Then
                     MsgBox("You successfully Compiled all valid Events at " & Directory & "!", 0, "EasyVent Editor Super Perfect v1.7 by SampleModder")
                 Else
                     MsgBox(Error_Message & vbNewLine & "Please error-check these events and try again!", 0, "EasyVent Editor Super Perfect v1.7 by SampleModder")
                     Error_Check = 0
+                    Error_Message = ""
                 End If
             Else
                 MsgBox("You forgot to place your TEST.EVT file into the main Folder!  Can't Compile without anything to Compile to!  Add it in and try again!", 0, "EasyVent Editor Super Perfect v1.7 by SampleModder")

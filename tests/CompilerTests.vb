@@ -40,7 +40,7 @@ Public Class CompilerTests
                 File.WriteAllBytes(Test_Evt, New Byte(4095999) {})
                 Directory.CreateDirectory(Path.Combine(Folder, "Typed Folder"))
                 File.WriteAllText(Path.Combine(Folder, "Typed Folder/EVT_003_003.txt"), "Offset(x00006000)")
-                ' Compile_Directory checks the folder that the last Open or Save took from ComboBox4.
+                File.WriteAllText(Path.Combine(Folder, "Typed Folder/Offset(x00008000).txt"), "Offset(x00008000)")
                 Main_Window.ComboBox1.Text = "Event 00004000 0x002"
                 Main_Window.ComboBox4.Text = "Typed Folder"
                 Main_Window.TextBox1.Text = "Offset(x00004000)"
@@ -51,6 +51,12 @@ Public Class CompilerTests
                 Assert.Equal({"You successfully Compiled all valid Events at Typed Folder!"}, Messages)
                 Assert.Contains("Offset(x00004000)", Slot(&H4000, &H2000))
                 Assert.Contains("Offset(x00006000)", Slot(&H6000, &H2000))
+                Assert.Contains("Offset(x00008000)", Slot(&H8000, &H2000))
+
+                Main_Window.ComboBox4.Text = "Missing Folder"
+                Main_Window.Button3.PerformClick()
+                Messages = Answered(Sub() MyProject.Forms.Form5.Button2.PerformClick())
+                Assert.Equal({"Invalid Directory chosen!  Please choose or enter a valid Directory and try again!"}, Messages)
             End Sub)
     End Sub
 
