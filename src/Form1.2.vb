@@ -99,19 +99,15 @@ Partial Public Class Form1
                 SearchLoopCheck = 1
                 ' The wrap restarts at index 0 and always highlights. It takes match case from
                 ' Form7.CheckBox1 rather than from the MatchCase argument. TextToFind is already
-                ' lowered here when the search was not case sensitive.
-                SearchText(TextToFind, TextToReplace, 0, CurrentText.Length, True, Form7.CheckBox1.Checked)
-                ' Exit Function leaves the return value at 0, not the inner call's result.
-                ' StartSearch was already set by the inner call.
-                Exit Function
+                ' lowered here when the search was not case sensitive. The inner call's result is
+                ' returned, and it has already set StartSearch.
+                Return SearchText(TextToFind, TextToReplace, 0, CurrentText.Length, True, Form7.CheckBox1.Checked)
             Else
-                ' Reached when the user declines the wrap or the search already wrapped. On a
-                ' decline with the flag still 0, execution falls through, StartSearch becomes 0
-                ' and -1 is returned.
+                ' Reached when the user declines the wrap or the search already wrapped. Either
+                ' way execution falls through, StartSearch becomes 0 and -1 is returned.
                 If SearchLoopCheck = 1 Then
                     'We tell the user there is no more search results for their Term in the script.
                     MsgBox("No more entries for your Search target in your editing window!", vbOKOnly, "EasyVent Editor Super Perfect v1.7 by PelriLio")
-                    Exit Function
                 End If
             End If
         End If

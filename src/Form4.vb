@@ -28,8 +28,8 @@ Public Class Form4
             Target = "0" + Target
         End If
 
-        ' Anything longer than two characters after stripping is rejected.
-        If (Mid(Target, 3, 1) <> "") Then
+        ' Anything but two hexadecimal digits after stripping and padding is rejected.
+        If (Mid(Target, 2, 1) = "") Or (Mid(Target, 3, 1) <> "") Or Not IsNumeric("&H" + Target) Then
             Error_Message = Error_Message + "This Unit ID is invalid.  Please enter a valid two-digit hexadecimal Unit ID." + vbCrLf
             Fatal_Error = 1
         End If
@@ -268,5 +268,6 @@ Public Class Form4
         ' form load throws.
         sFileText4 = New System.IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory() & "Help List\3B SpriteMove.txt")
         TextBox9.Text = sFileText4.ReadToEnd
+        sFileText4.Close()
     End Sub
 End Class
