@@ -147,7 +147,7 @@ Partial Public Class Form1
                 Psx_Overwrite.Write(Offset_Finder(0))
                 Psx_Overwrite.Close()
                 PSX_Check = 1
-            ElseIf IsNumeric(Val("&H" & Offset)) = True And Val("&H" & Offset) <= Val("&H003E6000") = True And Offset = "00002000" = False Then
+            ElseIf IsNumeric("&H" & Offset) = True And Val("&H" & Offset) <= Val("&H003E6000") = True And Offset = "00002000" = False Then
                 ' The slot before this one starts 0x2000 lower; for example, 00006000 gives
                 ' "4000", because Hex drops leading zeros.
                 Offset = Hex(Val("&H" & Offset) - Val("&H" & "2000"))

@@ -94,6 +94,13 @@ Public Class EventFileTests
                 Assert.Contains("Offset(x00004000) renamed", Psx)
                 Assert.DoesNotContain(Event_Text, Psx)
                 Assert.Contains("Offset(x00006000) added", Psx)
+
+                ' A name without an offset is refused for PSX Events.txt.
+                Main_Window.ComboBox1.Text = "Intro Scene"
+                Main_Window.Button2.PerformClick()
+                Messages = Answered(Sub() MyProject.Forms.Form6.Button2.PerformClick())
+                Assert.EndsWith("PSX Events specified offset is invalid!  Please use a valid offset in your name!", Messages.Single())
+                Assert.Equal(Psx, Written("PSX Events.txt"))
             End Sub)
     End Sub
 
