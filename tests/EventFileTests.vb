@@ -10,13 +10,14 @@ Public Class EventFileTests
     Const Marker As String = "//____Don't Remove This Comment"
 
     ''' <summary>
-    ''' Types an event name and a folder, then saves with Form6's answer and returns the messages.
+    ''' Types an event name, a folder and the event, then saves with Form6's answer and returns the
+    ''' messages.
     ''' </summary>
-    Shared Function Save(ByVal Main_Window As WindowsApplication1.Form1, ByVal Answer As String, Optional ByVal Typed_Folder As String = "Typed Folder") As List(Of String)
+    Shared Function Save(ByVal Main_Window As WindowsApplication1.Form1, ByVal Answer As String, Optional ByVal Typed_Folder As String = "Typed Folder", Optional ByVal Name As String = "Event 00004000 0x002 Test", Optional ByVal Text As String = Event_Text) As List(Of String)
         Directory.CreateDirectory(Path.Combine(Folder, "Typed Folder"))
-        Main_Window.ComboBox1.Text = "Event 00004000 0x002 Test"
+        Main_Window.ComboBox1.Text = Name
         Main_Window.ComboBox4.Text = Typed_Folder
-        Main_Window.TextBox1.Text = Event_Text
+        Main_Window.TextBox1.Text = Text
         Main_Window.Button2.PerformClick()
         Dim Button = If(Answer = "Yes", MyProject.Forms.Form6.Button1, MyProject.Forms.Form6.Button2)
         Return Answered(Sub() Button.PerformClick())
@@ -73,22 +74,15 @@ Public Class EventFileTests
                 Assert.Contains(Event_Text, Psx)
                 Assert.DoesNotContain("old", Psx)
 
-                Main_Window.ComboBox1.Text = "Event 00006000 0x003 Test"
-                Main_Window.TextBox1.Text = "Offset(x00006000) added"
-                Main_Window.Button2.PerformClick()
-                Messages = Answered(Sub() MyProject.Forms.Form6.Button2.PerformClick())
+                Messages = Save(Main_Window, "No", Decompiled, "Event 00006000 0x003 Test", "Offset(x00006000) added")
                 Assert.EndsWith("Event written to PSX Events.txt, waiting to compile!", Messages.Single())
                 Psx = Written("PSX Events.txt")
                 Assert.InRange(Psx.IndexOf("Offset(x00006000) added"), Psx.IndexOf(Event_Text) + 1, Integer.MaxValue)
 
                 ' The first slot goes to the start of the file, and an "EVT_<decimal>_<hex>" name
                 ' saves into the slot of its script number.
-                For Each Slot In {"Event 00002000 0x001 Test|Offset(x00002000) first", "EVT_002_002|Offset(x00004000) renamed"}
-                    Main_Window.ComboBox1.Text = Slot.Split("|")(0)
-                    Main_Window.TextBox1.Text = Slot.Split("|")(1)
-                    Main_Window.Button2.PerformClick()
-                    Answered(Sub() MyProject.Forms.Form6.Button2.PerformClick())
-                Next
+                Save(Main_Window, "No", Decompiled, "Event 00002000 0x001 Test", "Offset(x00002000) first")
+                Save(Main_Window, "No", Decompiled, "EVT_002_002", "Offset(x00004000) renamed")
                 Psx = Written("PSX Events.txt")
                 Assert.StartsWith(Marker & "Offset(x00002000) first", Psx)
                 Assert.Contains("Offset(x00004000) renamed", Psx)
@@ -96,9 +90,7 @@ Public Class EventFileTests
                 Assert.Contains("Offset(x00006000) added", Psx)
 
                 ' A name without an offset is refused for PSX Events.txt.
-                Main_Window.ComboBox1.Text = "Intro Scene"
-                Main_Window.Button2.PerformClick()
-                Messages = Answered(Sub() MyProject.Forms.Form6.Button2.PerformClick())
+                Messages = Save(Main_Window, "No", Decompiled, "Intro Scene")
                 Assert.EndsWith("PSX Events specified offset is invalid!  Please use a valid offset in your name!", Messages.Single())
                 Assert.Equal(Psx, Written("PSX Events.txt"))
             End Sub)
