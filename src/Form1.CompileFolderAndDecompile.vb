@@ -19,15 +19,15 @@ Partial Public Class Form1
                 Dim High As String = "2"
                 Dim Low_Value As Integer = 8192
                 Dim High_Value As Integer = 1
-                Dim Dex_Catcher As String = "2000"
+                Dim Previous_Low As String = "2000"
                 Dim NewLine As String = ""
                 ' Indices run up to 498. The counter is left at 1 after a run, so the first run
                 ' starts at 0 and later runs start at 1.
                 Do While Compile_Loop < 499
-                    ' Dex_Catcher holds the offset from the previous pass, or "4000" before the
+                    ' Previous_Low holds the offset from the previous pass, or "4000" before the
                     ' first pass. CloseCompilerWindow is therefore given the prior index's value,
                     ' not the current one.
-                    Dex_Catcher = Low
+                    Previous_Low = Low
                     ' Each index gives two keys: an offset of index × 0x2000 and a short id equal
                     ' to the index. Index 5 gives Low_Value 40960 and High_Value 5. The last
                     ' index, 498, gives 4079616 (0x3E4000) and 498 (0x1F2).
@@ -54,7 +54,7 @@ Partial Public Class Form1
                     Loop
                     Chosen_Event = "Event " & Low
                     Offset = "Offset(x" & Low & ")"
-                    CloseCompilerWindow(Dex_Catcher)
+                    CloseCompilerWindow(Previous_Low)
                     ' Only the first existing name is compiled for an index. The order is Event
                     ' <offset>.txt, Event <offset>\event.txt, the PSX Events.txt section,
                     ' EVT_<decimal>_<id>.txt, EVT_<decimal>_<id>\event.txt, Event <offset>

@@ -208,12 +208,9 @@ Partial Public Class Form1
     End Sub
     Private Sub CloseCompilerWindow(ByVal MultiOffset As String)
         Map_Toggle = 0
-        Dim test1 As Long
-        Dim test2 As Long
-        Dim test3 As Long
-        Dim test4 As Long
-        Dim test5 As Long
-        Dim test6 As Long
+        Dim Process_Handle As Long
+        Dim Window_Handle As Long
+        Dim Process_Id As Long
         ' Each title is listed twice, so two windows with the same title are closed one after the
         ' other; only slots 0 to 3 are visited.
         Programs(0) = "Event_decompiler_2"
@@ -222,10 +219,10 @@ Partial Public Class Form1
         Programs(3) = "Event_compiler_2"
         Programs(4) = ""
         While ProgramCount < 4
-            test3 = FindWindow(vbNullString, Programs(ProgramCount))
+            Window_Handle = FindWindow(vbNullString, Programs(ProgramCount))
             ' While MultiCompile is 1, a compiler window still found at slot 2 is taken as the
             ' compiler stopping on an error for MultiOffset.
-            If ProgramCount = 2 And test3 <> 0 And MultiCompile = 1 Then
+            If ProgramCount = 2 And Window_Handle <> 0 And MultiCompile = 1 Then
                 If Error_Message = "" Then
                     Error_Message = "Error found in Event written to Offset " & MultiOffset & "."
                     Error_Check = 1
@@ -233,15 +230,14 @@ Partial Public Class Form1
                     Error_Message = Error_Message & vbCrLf & "Error found in Event written to Offset " & MultiOffset & "."
                 End If
             End If
-            test2 = GetWindowThreadProcessId(test3, test6)
-            ' &H100000 is the SYNCHRONIZE access right, which is enough for the wait below.
-            test1 = OpenProcess(&H100000, 0, test6)
-            ' &H10 is WM_CLOSE; posting it asks the window to close and returns without waiting.
-            test5 = PostMessage(test3, &H10, 0, 0)
-            ' A timeout of -1 waits without limit, so the form stays busy until that process
-            ' exits.
-            test4 = WaitForSingleObject(test1, -1)
-            test3 = FindWindow(vbNullString, Programs(ProgramCount))
+            GetWindowThreadProcessId(Window_Handle, Process_Id)
+            ' SYNCHRONIZE is enough for the wait below.
+            Process_Handle = OpenProcess(SYNCHRONIZE, 0, Process_Id)
+            ' Posting WM_CLOSE asks the window to close and returns without waiting.
+            PostMessage(Window_Handle, WM_CLOSE, 0, 0)
+            ' INFINITE waits without limit, so the form stays busy until that process exits.
+            WaitForSingleObject(Process_Handle, INFINITE)
+            Window_Handle = FindWindow(vbNullString, Programs(ProgramCount))
             ProgramCount += 1
         End While
         ProgramCount = Nothing
