@@ -219,17 +219,17 @@ Partial Public Class Form1
                 ' CloseCompilerWindow sets Error_Check and Error_Message for each event that
                 ' stopped on an error. Both are cleared after a failure report.
                 If Error_Check = 0 Then
-                    MsgBox("You successfully Compiled all valid Events at " & Directory & "!", 0, "EasyVent Editor Super Perfect v1.7 by SampleModder")
+                    MsgBox("You successfully Compiled all valid Events at " & Directory & "!", vbOKOnly, "EasyVent Editor Super Perfect v1.7 by SampleModder")
                 Else
-                    MsgBox(Error_Message & vbNewLine & "Please error-check these events and try again!", 0, "EasyVent Editor Super Perfect v1.7 by SampleModder")
+                    MsgBox(Error_Message & vbNewLine & "Please error-check these events and try again!", vbOKOnly, "EasyVent Editor Super Perfect v1.7 by SampleModder")
                     Error_Check = 0
                     Error_Message = ""
                 End If
             Else
-                MsgBox("You forgot to place your TEST.EVT file into the main Folder!  Can't Compile without anything to Compile to!  Add it in and try again!", 0, "EasyVent Editor Super Perfect v1.7 by SampleModder")
+                MsgBox("You forgot to place your TEST.EVT file into the main Folder!  Can't Compile without anything to Compile to!  Add it in and try again!", vbOKOnly, "EasyVent Editor Super Perfect v1.7 by SampleModder")
             End If
         Else
-            MsgBox("Invalid Directory chosen!  Please choose or enter a valid Directory and try again!", 0, "EasyVent Editor Super Perfect v1.7 by SampleModder")
+            MsgBox("Invalid Directory chosen!  Please choose or enter a valid Directory and try again!", vbOKOnly, "EasyVent Editor Super Perfect v1.7 by SampleModder")
         End If
         Compile_Loop = 1
     End Sub
@@ -241,9 +241,9 @@ Partial Public Class Form1
                 CloseCompilerWindow("")
                 Shell("Event Decompiler 2\Event_Decompiler_2.04.exe", vbHide)
                 Shell("Event_Decompiler_2.04.exe", vbHide)
-                MsgBox("Your Events were successfully Decompiled from the provided TEST.EVT!", 0, "EasyVent Editor Super Perfect v1.7 by SampleModder")
+                MsgBox("Your Events were successfully Decompiled from the provided TEST.EVT!", vbOKOnly, "EasyVent Editor Super Perfect v1.7 by SampleModder")
             Else
-                MsgBox("You forgot to place you TEST.EVT into the main Folder!  Can't Decompile without something to Decompile!  Add it in and try again!", 0, "EasyVent Editor Super Perfect v1.7 by SampleModder")
+                MsgBox("You forgot to place you TEST.EVT into the main Folder!  Can't Decompile without something to Decompile!  Add it in and try again!", vbOKOnly, "EasyVent Editor Super Perfect v1.7 by SampleModder")
             End If
         End If
     End Sub
@@ -268,7 +268,7 @@ Partial Public Class Form1
             If IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "EasyVent Editor Super Perfect v1.7 README.txt") Then
                 If MsgBox("Would you like to open the README file for help?", vbYesNo, "EasyVent Editor Super Perfect v1.7 by SampleModder") = vbYes Then Form8.Show() : Form8.Focus()
             Else
-                MsgBox("README not found!  Sorry!", 0, "EasyVent Editor Super Perfect v1.7 by SampleModder")
+                MsgBox("README not found!  Sorry!", vbOKOnly, "EasyVent Editor Super Perfect v1.7 by SampleModder")
             End If
         End If
     End Sub

@@ -88,7 +88,7 @@ Partial Public Class Form1
             'Here, a Variable called SearchLoopCheck is used to verify if the Search may Loop.
             'The user is asked if they want to loop the Search once again.
             'If they do and the Search has not looped yet, the Search is ran from the beginning of the text.
-            If SearchLoopCheck = 0 AndAlso MsgBox("You reached the end of your Event! Return to the beginning and continue your Find/Replace?", vbYesNo, "EasyVent Editor Super Perfect v1.7 by PelriLio") = 6 Then
+            If SearchLoopCheck = 0 AndAlso MsgBox("You reached the end of your Event! Return to the beginning and continue your Find/Replace?", vbYesNo, "EasyVent Editor Super Perfect v1.7 by PelriLio") = vbYes Then
 
                 'If the User Accepts, the Variable is set to a value of 1 (True), in order to prevent infinite looping.
                 'Note:  If this is not done, the loop found below will loop forver to the point the feature is useless.

@@ -258,9 +258,9 @@ Partial Public Class Form1
                 Offset = Offset.Remove(8)
                 Offset = Offset & "0"
 
-                ' Style 0 starts the compiler hidden, and Wait 0 returns at once; the waiting
-                ' happens in CloseCompilerWindow.
-                Shell("Event_Compiler_2.01b.exe", 0, 0, -1)
+                ' The compiler starts hidden and Shell returns at once; the waiting happens in
+                ' CloseCompilerWindow.
+                Shell("Event_Compiler_2.01b.exe", vbHide, False, -1)
                 ' MultiCompile is 1 only around this call, so only windows from this run count as
                 ' errors.
                 MultiCompile = 1
