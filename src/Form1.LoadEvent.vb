@@ -29,7 +29,6 @@ Partial Public Class Form1
             Script_Finder = Chosen_Event_With_Script.Split("~")
             Script_Finder(1) = Script_Finder(1).Insert(3, "~")
             Script_Finder = Script_Finder(1).Split("~")
-            Script_Finder(0) = Script_Finder(0)
             Event_Script = Script_Finder(0)
             ' Reads the three characters as hex. For example, "01F" becomes 31. Val stops at the
             ' first character that is not hex, so "ZZZ" becomes 0.
@@ -59,15 +58,11 @@ Partial Public Class Form1
 
             End If
 
-Cleanup:
-
             ' Left-pads to at least three characters so the EVT_ names line up, e.g. "1F" becomes
             ' "01F".
             While Mid(Event_Script, 3, 1) = ""
 
                 Event_Script = "0" + Event_Script
-
-                GoTo Cleanup
 
             End While
 
@@ -111,19 +106,19 @@ Cleanup:
 
                 ' This branch reads PSX Events.txt from the base directory itself, not from the
                 ' chosen folder.
-                Dim Seek_Textbox As New System.IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & "PSX Events.txt")
-                Dim Replace_Molester As String = Seek_Textbox.ReadToEnd
-                Seek_Textbox.Close()
+                Dim Psx_Open As New System.IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & "PSX Events.txt")
+                Dim Psx_Text As String = Psx_Open.ReadToEnd
+                Psx_Open.Close()
                 ' Offset keeps this wrapped form afterwards, so Previous_Offset receives
                 ' "Offset(x...)" when this branch runs.
                 Offset = "Offset(x" + Offset + ")"
 
-                If InStr(Replace_Molester, Offset) > 0 Then
+                If InStr(Psx_Text, Offset) > 0 Then
 
-                    Replace_Molester = Replace(Replace_Molester, Offset, "~~")
+                    Psx_Text = Replace(Psx_Text, Offset, "~~")
                     ' Each marker becomes "~~", so piece 2 is the text after the first marker. The
                     ' marker's presence is checked first, so piece 2 always exists.
-                    Dim Replace_Array() As String = Replace_Molester.Split("~")
+                    Dim Replace_Array() As String = Psx_Text.Split("~")
                     ' The text stops at the first "_" or "~" after the marker. For example,
                     ' "Offset(x..)Body_rest" gives "Offset(x..)Body".
                     Replace_Array = Replace_Array(2).Split("_")

@@ -65,7 +65,6 @@ Partial Public Class Form1
             Custom_Name = Script_Finder(0)
             Script_Finder(1) = Script_Finder(1).Insert(3, "~")
             Script_Finder = Script_Finder(1).Split("~")
-            Script_Finder(0) = Script_Finder(0)
 
             Event_Script = Script_Finder(0)
             Decimal_Script = "&H" & Event_Script

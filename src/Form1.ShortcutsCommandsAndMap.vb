@@ -21,7 +21,7 @@ Partial Public Class Form1
             ElseIf e.KeyCode.ToString = "D" OrElse e.KeyCode.ToString = "d" Then
                 Button4.PerformClick()
                 e.Handled = True
-            ElseIf e.KeyCode.ToString = "E" OrElse e.KeyCode.ToString = "E" Then
+            ElseIf e.KeyCode.ToString = "E" OrElse e.KeyCode.ToString = "e" Then
                 Button3.PerformClick()
                 e.Handled = True
             ElseIf e.KeyCode.ToString = "R" OrElse e.KeyCode.ToString = "r" Then

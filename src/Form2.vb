@@ -30,7 +30,7 @@ Public Class Form2
             ElseIf (e.KeyCode.ToString) = "N" OrElse (e.KeyCode.ToString) = "n" Then
                 Button1.PerformClick()
                 e.Handled = True
-            ElseIf (e.KeyCode.ToString) = "D" OrElse (e.KeyCode.ToString) = "D" Then
+            ElseIf (e.KeyCode.ToString) = "D" OrElse (e.KeyCode.ToString) = "d" Then
                 Button2.PerformClick()
                 e.Handled = True
             End If

@@ -263,11 +263,11 @@ Public Class Form4
     End Sub
 
     Private Sub Form4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim sFileText4 As System.IO.StreamReader
+        Dim Help_File As System.IO.StreamReader
         ' The help file is read from under the application's base directory. If it is missing, the
         ' form load throws.
-        sFileText4 = New System.IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory() & "Help List\3B SpriteMove.txt")
-        TextBox9.Text = sFileText4.ReadToEnd
-        sFileText4.Close()
+        Help_File = New System.IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory() & "Help List\3B SpriteMove.txt")
+        TextBox9.Text = Help_File.ReadToEnd
+        Help_File.Close()
     End Sub
 End Class
