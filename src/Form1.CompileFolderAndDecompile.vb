@@ -20,7 +20,7 @@ Partial Public Class Form1
                 Dim Low_Value As Integer = 8192
                 Dim High_Value As Integer = 1
                 Dim Previous_Low As String = "2000"
-                Dim NewLine As String = ""
+                Dim Event_Text As String = ""
                 ' Indices run up to 498. The counter is left at 1 after a run, so the first run
                 ' starts at 0 and later runs start at 1.
                 Do While Compile_Loop < 499
@@ -63,24 +63,24 @@ Partial Public Class Form1
                     ' when both exist.
                     If IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & ".txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
                         ' The marker is added here and again in the written string, so event.txt
                         ' holds two marker lines at each end of the script.
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         ' Shell waits for the compiler to end before the loop moves on and the next
                         ' match rewrites event.txt.
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & "\event.txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf (Directory = "Decompiled TEST.EVT (PSX Events.txt Notepad File)") And IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "\PSX Events.txt") Then
@@ -107,110 +107,110 @@ Partial Public Class Form1
                         End If
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\EVT_" & Decimal_Script & "_" & High & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\EVT_" & Decimal_Script & "_" & High & ".txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\EVT_" & Decimal_Script & "_" & High & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\EVT_" & Decimal_Script & "_" & High & "\event.txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & " 0x" & High & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & " 0x" & High & ".txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Offset & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Offset & ".txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & High & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & High & ".txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\x" & High & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\x" & High & ".txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\0x" & High & ".txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\0x" & High & ".txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & " 0x" & High & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Chosen_Event & " 0x" & High & "\event.txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Low & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & Low & "\event.txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & High & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\" & High & "\event.txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\x" & High & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\x" & High & "\event.txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     ElseIf IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & Directory & "\0x" & High & "\event.txt") Then
                         Dim Sr As New IO.StreamReader(AppDomain.CurrentDomain.BaseDirectory & Directory & "\0x" & High & "\event.txt")
-                        NewLine = Sr.ReadToEnd
+                        Event_Text = Sr.ReadToEnd
                         Sr.Close()
-                        NewLine = "//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment"
+                        Event_Text = "//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment"
                         Dim Write As New IO.StreamWriter(AppDomain.CurrentDomain.BaseDirectory & "\event.txt")
-                        Write.Write("//____Don't Remove This Comment" & vbNewLine & NewLine & vbNewLine & "//____Don't Remove This Comment")
+                        Write.Write("//____Don't Remove This Comment" & vbNewLine & Event_Text & vbNewLine & "//____Don't Remove This Comment")
                         Write.Close()
                         Shell("Event_Compiler_2.01b.exe", vbHide, True)
                     End If
