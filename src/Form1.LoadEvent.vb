@@ -52,7 +52,7 @@ Partial Public Class Form1
 
             ' Names used for the Chosen_Event_With_Script patterns are capped at the first 20
             ' characters.
-            If Not Chosen_Event_With_Script.Length < 20 Then
+            If Chosen_Event_With_Script.Length > 20 Then
 
                 Chosen_Event_With_Script = Chosen_Event_With_Script.Remove(20)
 

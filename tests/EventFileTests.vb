@@ -111,6 +111,12 @@ Public Class EventFileTests
                 Main_Window.Button1.PerformClick()
                 Assert.Equal("changed", Main_Window.TextBox1.Text)
 
+                ' A name of exactly 20 characters, the length of the names' cap, opens too.
+                File.WriteAllText(Path.Combine(Folder, "Typed Folder/Event 00004000.txt"), "twenty")
+                Main_Window.ComboBox1.Text = "Event 00004000 0x002"
+                Main_Window.Button1.PerformClick()
+                Assert.Equal("twenty", Main_Window.TextBox1.Text)
+
                 ' Short typed names, with and without a space, open the file of that name.
                 For Each Typed In {"Intro Scene", "EVT_003_003"}
                     File.WriteAllText(Path.Combine(Folder, "Typed Folder/" & Typed & ".txt"), Typed)
