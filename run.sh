@@ -19,6 +19,7 @@ if [ "$1" = test ]; then
   # base folder that the program reads its files from is the program's.
   packages=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')
   cp "$packages"/xunit.runner.console/2.9.3/tools/net48/* .
-  exec xvfb-run -a mono xunit.console.exe Tests.dll -noappdomain -parallel none
+  # -noreset keeps Xvfb up when the tests' first X connection closes, so Windows Forms' own is not dropped.
+  exec xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" mono xunit.console.exe Tests.dll -noappdomain -parallel none
 fi
 exec mono WindowsApplication1.exe
